@@ -266,7 +266,7 @@ Public Class RetrieveParticipantPresenter
     End Property
     Public ReadOnly Property OldPartId() As String
         Get
-            Return _systemParmService.GetSystemParameter(" ClinicServices.ShowOldParticipantID").CharacterValue
+            Return _systemParmService.GetSystemParameter("ClinicServices.ShowOldParticipantID").CharacterValue
         End Get
     End Property
     Public ReadOnly Property DisplayFirstNameFirst() As String
