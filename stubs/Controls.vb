@@ -124,6 +124,8 @@ Namespace TALMEBEX.Infrastructure.Control
             End Get
             Set(ByVal value As Date)
                 If value = New Date(0) Then
+                    ' The calendar opens on today, so picking any other date is a change.
+                    MyBase.Value = Date.Today
                     _nullableValue = Nothing
                 Else
                     MyBase.Value = value
@@ -143,7 +145,7 @@ Namespace TALMEBEX.Infrastructure.Control
             End Set
         End Property
 
-        ''' <summary>A date the user picks becomes the value.</summary>
+        ''' <summary>A date the user picks or types becomes the value.</summary>
         Protected Overrides Sub OnValueChanged(ByVal eventargs As System.EventArgs)
             _nullableValue = If(UseTime, MyBase.Value, MyBase.Value.Date)
             ShowValue()
@@ -153,6 +155,7 @@ Namespace TALMEBEX.Infrastructure.Control
         Private Sub ShowValue()
             Format = DateTimePickerFormat.Custom
             MyBase.CustomFormat = If(_nullableValue.HasValue, _customFormat, " ")
+            Invalidate()
         End Sub
     End Class
 
