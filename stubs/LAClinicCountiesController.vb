@@ -65,7 +65,11 @@ Namespace TALMEBEX.LAClinicCountiesController
 
         Private Shared Function Agencies(ByVal elements As IEnumerable(Of XElement), ByVal addBlankAgency As Boolean, ByVal addBlankClinic As Boolean, ByVal excludeDeleted As Boolean) As ClientList(Of [Interface].BusinessEntities.cLocalAgency)
             Dim list As New ClientList(Of [Interface].BusinessEntities.cLocalAgency)
-            If addBlankAgency Then list.Add(New [Interface].BusinessEntities.cLocalAgency)
+            ' The blank agency carries one blank clinic, so choosing it puts the Clinic list back on blank.
+            If addBlankAgency Then
+                list.Add(New [Interface].BusinessEntities.cLocalAgency)
+                list(0).cClinicListList.Add(New [Interface].BusinessEntities.cClinicList)
+            End If
             For Each element As XElement In elements.Where(Function(e) Not (excludeDeleted AndAlso e.@deleted = "true"))
                 Dim agency As New [Interface].BusinessEntities.cLocalAgency With {.ID = New Guid(element.@id), .LANumberinstring = element.@number}
                 If addBlankClinic Then agency.cClinicListList.Add(New [Interface].BusinessEntities.cClinicList)

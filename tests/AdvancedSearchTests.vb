@@ -32,8 +32,10 @@ Public Class AdvancedSearchTests
             Assert.True(clinic.Enabled)
             Assert.Equal({"", "1", "3"}, clinic.Items.Cast(Of Object)().Select(Function(c) c.Clinicnumberinstring))
 
+            clinic.SelectedIndex = 1
             agency.SelectedIndex = 0
             Assert.False(clinic.Enabled)
+            Assert.Equal("", clinic.Text)
         End Using
     End Sub
 
@@ -77,6 +79,7 @@ Public Class AdvancedSearchTests
         Using panel As New Panel()
             panel.Choose("rdoAdvancedSearch")
             panel.Find(Of ComboBox)("cboLocalAgency").SelectedIndex = 2
+            panel.Find(Of ComboBox)("cboClinic").SelectedIndex = 1
             panel.Find(Of WICDateTimePicker)("dtmAdvancedSearch").Value = New Date(2019, 12, 12)
             panel.AdvancedSearch(lastName:="Johnson", firstName:="Noah", aliasNames:=True, zipCode:="73301", phone:="7375550404")
             Assert.Equal({"100402"}, panel.Column("FFMemberID"))
@@ -85,6 +88,7 @@ Public Class AdvancedSearchTests
             panel.Click("btnClear")
 
             Assert.Equal(0, panel.Find(Of ComboBox)("cboLocalAgency").SelectedIndex)
+            Assert.Equal("", panel.Find(Of ComboBox)("cboClinic").Text)
             Assert.Equal("", panel.Find(Of TextBox)("txtLastName").Text & panel.Find(Of TextBox)("txtFirstName").Text & panel.Find(Of TextBox)("txtZipCode").Text & panel.Find(Of MaskedTextBox)("txtHomePhoneNumber").Text)
             Assert.False(panel.Find(Of CheckBox)("chkIncludedAliasNames").Checked)
             Assert.Null(panel.Find(Of WICDateTimePicker)("dtmAdvancedSearch").NullableValue)
