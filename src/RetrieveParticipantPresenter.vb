@@ -411,7 +411,7 @@ Public Class RetrieveParticipantPresenter
 
         ' An unmatched tag returns the empty parameters created above. Family ID and Person ID
         ' must be numeric text or Convert.ToInt32 throws. ValidateSimpleSearch must run first
-        ' to keep the length at nine characters or fewer.
+        ' to keep them numeric and nine characters or fewer.
         Select Case searchTag
 
             Case "Family ID"
@@ -452,7 +452,7 @@ Public Class RetrieveParticipantPresenter
                 'Validations do not apply if the Search Tag is Social Security Number.
                 'The search tag 'SSN' is hidden from the End users. Use of 'SSN' is limited to finding participants who have same SSN numbers from Data Table.
                 Case "Family ID"
-                    Select Case searchText.Length > 9
+                    Select Case searchText.Length > 9 OrElse Not Integer.TryParse(searchText, Nothing)
                         Case True
                             _error = True
                             _errormsg = _errorMessageService.GetErrorMessage(9522)
@@ -462,19 +462,17 @@ Public Class RetrieveParticipantPresenter
                             _errormsg.PublicErrorDc = _msg.Replace("{0}", "Family ID ")
                             _errorList.Add(_errormsg)
                     End Select
-                    ' The length test is repeated because the Select Case above does not stop
-                    ' the flow. Text of nine characters or fewer always fits Int32
-                    ' (999,999,999 is below 2,147,483,647), while longer text could overflow
-                    ' Convert.ToInt32. Non-numeric text still makes Convert.ToInt32 throw a
-                    ' FormatException. A match with the family already loaded in the data
+                    ' The Select Case above does not stop the flow, so the comparison runs only
+                    ' when it found no error: longer or non-numeric text would make
+                    ' Convert.ToInt32 throw. A match with the family already loaded in the data
                     ' module adds message 10063.
-                    If searchText.Length <= 9 AndAlso Convert.ToInt32(searchText) = ClinicServiceDataModule.BenefitFamily.FFFamilyID Then
+                    If Not _error AndAlso Convert.ToInt32(searchText) = ClinicServiceDataModule.BenefitFamily.FFFamilyID Then
                         _error = True
                         _errormsg = _errorMessageService.GetErrorMessage(10063)
                         _errorList.Add(_errormsg)
                     End If
                 Case "Person ID"
-                    Select Case searchText.Length > 9
+                    Select Case searchText.Length > 9 OrElse Not Integer.TryParse(searchText, Nothing)
                         Case True
 
                             _error = True
@@ -484,10 +482,10 @@ Public Class RetrieveParticipantPresenter
                             _errorList.Add(_errormsg)
                     End Select
                     For Each _familymember As TALMEBEX.ClinicServicesDataModule.Interface.BusinessEntities.cFamilyMember In Me.ClinicServiceDataModule.BenefitFamily.cFamilyMemberList
-                        ' This is the same nine-character guard as for Family ID, tested
-                        ' against each member of the loaded family. Exit For keeps this to at
-                        ' most one 10063 message even if several members share the ID.
-                        If searchText.Length <= 9 AndAlso Convert.ToInt32(searchText) = _familymember.FFMemberID Then
+                        ' This is the same guard as for Family ID, tested against each member
+                        ' of the loaded family. Exit For keeps this to at most one 10063
+                        ' message even if several members share the ID.
+                        If Not _error AndAlso Convert.ToInt32(searchText) = _familymember.FFMemberID Then
                             _error = True
                             _errormsg = _errorMessageService.GetErrorMessage(10063)
                             _errorList.Add(_errormsg)

@@ -51,11 +51,13 @@ Public Class SimpleSearchTests
     End Sub
 
     <Theory>
-    <InlineData("rdoFamilyId", "Family ID ")>
-    <InlineData("rdoPersonId", "Person ID ")>
-    Public Sub More_than_nine_digits_gives_9522_with_the_field(ByVal radioName As String, ByVal label As String)
+    <InlineData("rdoFamilyId", "Family ID ", "1234567890")>
+    <InlineData("rdoPersonId", "Person ID ", "1234567890")>
+    <InlineData("rdoFamilyId", "Family ID ", "12A")>
+    <InlineData("rdoPersonId", "Person ID ", "X7")>
+    Public Sub More_than_nine_digits_or_a_pasted_non_number_gives_9522_with_the_field(ByVal radioName As String, ByVal label As String, ByVal text As String)
         Using panel As New Panel()
-            panel.SimpleSearch(radioName, "1234567890")
+            panel.SimpleSearch(radioName, text)
 
             Assert.Equal({panel.Message(9522).Replace("{0}", label)}, panel.Messages())
             Assert.Equal(0, panel.Grid.Rows.Count)
