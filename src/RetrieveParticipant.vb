@@ -1058,8 +1058,10 @@ Public Class RetrieveParticipant
     ''' <remarks></remarks>
     Private Sub bsClinic_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs) Handles bsClinic.ListChanged
         ' Every change of the clinic list is rebuilt with an empty cClinicList first, so index 0
-        ' is the blank choice. The combo is bound to this copy, not to bsClinic.
-        If Not bsClinic Is Nothing AndAlso bsClinic.List.Count > 0 Then
+        ' is the blank choice, and an agency without clinics leaves only that choice. Before the
+        ' binding is set the list holds no clinics' type and is left alone. The combo is bound to
+        ' this copy, not to bsClinic.
+        If Not bsClinic Is Nothing AndAlso TypeOf bsClinic.List Is IEnumerable(Of cClinicList) Then
             Dim clinicList As New List(Of cClinicList)
             clinicList.Add(New cClinicList)
             clinicList.AddRange(bsClinic.List)
