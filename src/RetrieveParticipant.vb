@@ -808,9 +808,9 @@ Public Class RetrieveParticipant
     ''' <remarks></remarks>
     Private Sub btnRetreive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRetreive.Click
         Dim memberids As String = String.Empty
-        ' 6 is the value MsgBox returns for Yes. Starting at 6 means the retrieve goes ahead
-        ' without a prompt unless an additional endorser is checked.
-        Dim ret As Integer = 6
+        ' Starting at Yes means the retrieve goes ahead without a prompt unless an additional
+        ' endorser is checked.
+        Dim ret As MsgBoxResult = MsgBoxResult.Yes
         'ensures that the grid is populated
         If grdRetrieveParticipant.Rows.Count > 0 Then
             ' GetSelectedRows only ever sets this flag to True, so it has to be reset before each
@@ -824,7 +824,7 @@ Public Class RetrieveParticipant
             End If
 
             ' Only a Yes answer, or no prompt at all, retrieves. No leaves the selection as it is.
-            If ret = 6 Then
+            If ret = MsgBoxResult.Yes Then
                 Dim staffid As Guid = _presenter.StaffPersonID
 
                 ' No checked rows gives an empty string, which goes to the presenter's validation
@@ -978,7 +978,6 @@ Public Class RetrieveParticipant
             ' ascending, and clicking the same column again alternates. For example, Name gives
             ' ascending, Name again gives descending, Name a third time gives ascending, and then
             ' Category gives ascending.
-            Dim selectedColumn As String = grdRetrieveParticipant.Columns(selectedColumnIndex).DataPropertyName
             Dim selectedColumnName As String = grdRetrieveParticipant.Columns(selectedColumnIndex).DataPropertyName
             Dim changeOrderStatus As Integer
             clickeditems.Add(selectedColumnName)
