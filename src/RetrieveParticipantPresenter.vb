@@ -632,7 +632,7 @@ Public Class RetrieveParticipantPresenter
         Next
         _loginClinicId = _loginService.GetUserApplicationSetting().ClinicID
         ' The default "Endorser" is kept when the data module's label is Nothing or empty.
-        If Not String.IsNullOrEmpty(CType(_datamodule.HeadOfHouseholdLabel, String)) Then
+        If Not String.IsNullOrEmpty(_datamodule.HeadOfHouseholdLabel) Then
             _sysParamHOH = _datamodule.HeadOfHouseholdLabel
         End If
         ' This binds after the agency list and login clinic are loaded, so the view sees them
